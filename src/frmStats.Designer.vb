@@ -24,6 +24,10 @@ Partial Class frmStats
     Private Sub InitializeComponent()
         Dim ChartArea1 As System.Windows.Forms.DataVisualization.Charting.ChartArea = New System.Windows.Forms.DataVisualization.Charting.ChartArea()
         Dim Legend1 As System.Windows.Forms.DataVisualization.Charting.Legend = New System.Windows.Forms.DataVisualization.Charting.Legend()
+        Dim Series1 As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series()
+        Dim Series2 As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series()
+        Dim Series3 As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series()
+        Dim Series4 As System.Windows.Forms.DataVisualization.Charting.Series = New System.Windows.Forms.DataVisualization.Charting.Series()
         Me.cboPeriod = New System.Windows.Forms.ComboBox()
         Me.txtStartDate = New System.Windows.Forms.TextBox()
         Me.txtEndDate = New System.Windows.Forms.TextBox()
@@ -116,6 +120,16 @@ Partial Class frmStats
         Me.Chart1.ChartAreas.Add(ChartArea1)
         Legend1.Name = "Legend1"
         Me.Chart1.Legends.Add(Legend1)
+        Series1.Name = "Received"
+        Me.Chart1.Series.Add(Series1)
+        Series2.Name = "Sent"
+        Me.Chart1.Series.Add(Series2)
+        Series3.ChartType = System.Windows.Forms.DataVisualization.Charting.SeriesChartType.Line
+        Series3.Name = "Received average"
+        Me.Chart1.Series.Add(Series3)
+        Series4.ChartType = System.Windows.Forms.DataVisualization.Charting.SeriesChartType.Line
+        Series4.Name = "Sent average"
+        Me.Chart1.Series.Add(Series4)
         Me.Chart1.Location = New System.Drawing.Point(23, 58)
         Me.Chart1.Name = "Chart1"
         Me.Chart1.Size = New System.Drawing.Size(840, 392)
