@@ -170,7 +170,7 @@ Public Class frmStats
                 ' as sent and is dated by SentOn.
                 If Not obj.ReceivedByName.Equals("") Then
 
-                    If (obj.ReceivedTime >= Format(txtStartDate.Text, "yyyy-MM-dd hh:mm:ss")) And (obj.ReceivedTime <= Format(txtEndDate.Text, "yyyy-MM-dd hh:mm:ss")) Then
+                    If (obj.ReceivedTime >= CDate(txtStartDate.Text)) And (obj.ReceivedTime <= CDate(txtEndDate.Text)) Then
 
                         If Not exists(GetDate(obj.ReceivedTime), arlDict) Then
                             arlDict.Add(New BeanDict(GetDate(obj.ReceivedTime), obj.ReceivedTime, 0))
@@ -194,7 +194,7 @@ Public Class frmStats
 
                 Else
 
-                    If (obj.SentOn >= Format(txtStartDate.Text, "yyyy-MM-dd hh:mm:ss")) And (obj.SentOn <= Format(txtEndDate.Text, "yyyy-MM-dd hh:mm:ss")) Then
+                    If (obj.SentOn >= CDate(txtStartDate.Text)) And (obj.SentOn <= CDate(txtEndDate.Text)) Then
 
                         If Not exists(GetDate(obj.SentOn), arlDict) Then
                             arlDict.Add(New BeanDict(GetDate(obj.SentOn), obj.SentOn, 0))
