@@ -18,7 +18,7 @@ Public Class AddInTests
         Next
         Dim addIn As New OutlookAddInSTATS.ThisAddIn(New Microsoft.Office.Interop.Outlook.Application(store))
         CallByName(addIn, callback, CallType.Method, CType(Nothing, Microsoft.Office.Core.IRibbonControl))
-        Return Application.OpenForms(formName)
+        Return Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = formName)
     End Function
 
     <Fact>
@@ -34,7 +34,6 @@ Public Class AddInTests
         Assert.Equal("[3]" & vbTab & "ann@alpha.example" & vbCrLf & "[2]" & vbTab & "bob@beta.example" & vbCrLf & "[1]" & vbTab & "cid@alpha.example" & vbCrLf,
                      form.Controls("txtSenders").Text)
         Assert.Equal("[4]" & vbTab & "@alpha.example" & vbCrLf & "[2]" & vbTab & "@beta.example" & vbCrLf, form.Controls("txtSendersDomains").Text)
-        form.Close()
     End Sub
 
     <Fact>
@@ -51,7 +50,72 @@ Public Class AddInTests
                      form.Controls("txtReceivers").Text)
         Assert.Equal("[3]" & vbTab & ";@alpha.example;@beta.example" & vbCrLf & "[2]" & vbTab & ";@alpha.example" & vbCrLf & "[1]" & vbTab & ";@gamma.example" & vbCrLf,
                      form.Controls("txtReceiversDomains").Text)
-        form.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the statistics screen on the files, picks the period, types the dates and clicks Graphic.
+    ''' </summary>
+    Private Shared Function Graphic(period As Integer, startDate As String, endDate As String, ParamArray files As String()) As Form
+        Dim form = OpenForm("btnStats_Click", "frmStats", files)
+        CType(form.Controls("cboPeriod"), ComboBox).SelectedIndex = period
+        form.Controls("txtStartDate").Text = startDate
+        form.Controls("txtEndDate").Text = endDate
+        CType(form.Controls("btnDisplay"), Button).PerformClick()
+        Return form
+    End Function
+
+    Private Shared Function Points(form As Form, series As Integer) As String
+        Return String.Join(" ", CType(form.Controls("Chart1"), Chart).Series(series).Points.Select(Function(p) p.AxisLabel & "=" & p.YValues(0).ToString("0.##", CultureInfo.InvariantCulture)))
+    End Function
+
+    <Fact>
+    Public Sub StatisticsDrawsReceivedAndSentCountsWithTheirAverages()
+        Dim form = Graphic(2, "2025-01-01", "2025-12-31",
+            "Mailbox/Inbox/1.mail|ReceivedByName: Me|ReceivedTime: 2025-03-05 10:00:00",
+            "Mailbox/Inbox/2.mail|ReceivedByName: Me|ReceivedTime: 2025-03-20 18:30:00",
+            "Mailbox/Inbox/Old/3.mail|ReceivedByName: Me|ReceivedTime: 2025-05-01 08:00:00",
+            "Mailbox/Inbox/4.mail|ReceivedByName: Me|ReceivedTime: 2024-12-31 23:00:00",
+            "Mailbox/Sent Items/5.mail|SentOn: 2025-05-15 09:00:00",
+            "Mailbox/Sent Items/6.mail|SentOn: 2025-07-02 12:00:00",
+            "Mailbox/Sent Items/7.mail|SentOn: 2026-01-01 00:00:01")
+        Assert.Equal("2025-03=2 2025-05=1 2025-07=0", Points(form, 0))
+        Assert.Equal("2025-03=0 2025-05=1 2025-07=1", Points(form, 1))
+        Assert.Equal("2025-03=1 2025-05=1 2025-07=1", Points(form, 2))
+        Assert.Equal("2025-03=0.67 2025-05=0.67 2025-07=0.67", Points(form, 3))
+    End Sub
+
+    <Theory>
+    <InlineData(1, "2024-06-01=1 2025-03-05=2 2025-03-20=1")>
+    <InlineData(3, "2024=1 2025=3")>
+    Public Sub StatisticsGroupsByThePeriod(period As Integer, expected As String)
+        Dim form = Graphic(period, "2024-01-01", "2025-12-31",
+            "Mailbox/Inbox/1.mail|ReceivedByName: Me|ReceivedTime: 2025-03-05 10:00:00",
+            "Mailbox/Inbox/2.mail|ReceivedByName: Me|ReceivedTime: 2025-03-05 18:00:00",
+            "Mailbox/Inbox/3.mail|ReceivedByName: Me|ReceivedTime: 2025-03-20 09:00:00",
+            "Mailbox/Inbox/4.mail|ReceivedByName: Me|ReceivedTime: 2024-06-01 12:00:00")
+        Assert.Equal(expected, Points(form, 0))
+    End Sub
+
+    <Fact>
+    Public Sub StatisticsMarksAnEmptyStartDateAndDrawsNothing()
+        Dim form = Graphic(3, "", "2025-12-31", "Mailbox/Inbox/1.mail|ReceivedByName: Me|ReceivedTime: 2025-03-05 10:00:00")
+        Assert.Equal(Color.Red, form.Controls("txtStartDate").BackColor)
+        Assert.Equal("", Points(form, 0))
+    End Sub
+
+    <Fact>
+    Public Sub PeriodChoiceFillsTheDates()
+        Dim form = OpenForm("btnStats_Click", "frmStats")
+        Dim period = CType(form.Controls("cboPeriod"), ComboBox)
+        Dim dates = Function() form.Controls("txtStartDate").Text & " to " & form.Controls("txtEndDate").Text
+        period.SelectedIndex = 1
+        Assert.Equal(Today.ToString("yyyy-MM") & "-01 to " & Today.ToString("yyyy-MM") & "-" & Date.DaysInMonth(Today.Year, Today.Month), dates())
+        period.SelectedIndex = 2
+        Assert.Equal(Today.Year & "-01-01 to " & Today.Year & "-12-31", dates())
+        period.SelectedIndex = 3
+        Assert.Equal(Today.Year - 20 & "-01-01 to " & Today.Year & "-12-31", dates())
+        period.SelectedIndex = 0
+        Assert.Equal(Today.ToString("yyyy-MM-dd") & " 00:00:00 to " & Today.ToString("yyyy-MM-dd") & " 23:59:59", dates())
     End Sub
 
 End Class
