@@ -256,7 +256,7 @@ Public Class frmStats
         ' The key format follows the current period selection. Changing the period between runs
         ' therefore changes how mails are grouped.
         If cboPeriod.SelectedIndex = 0 Then
-            Return dt.Year & "-" & addZero(dt.Month) & "-" & addZero(dt.Day) & " " & dt.Hour & ":" & dt.Minute & ":" & dt.Second
+            Return dt.Year & "-" & addZero(dt.Month) & "-" & addZero(dt.Day) & " " & addZero(dt.Hour) & ":00"
         ElseIf cboPeriod.SelectedIndex = 1 Then
             Return dt.Year & "-" & addZero(dt.Month) & "-" & addZero(dt.Day)
         ElseIf cboPeriod.SelectedIndex = 2 Then

@@ -85,12 +85,13 @@ Public Class AddInTests
     End Sub
 
     <Theory>
+    <InlineData(0, "2024-06-01 12:00=1 2025-03-05 10:00=2 2025-03-20 09:00=1")>
     <InlineData(1, "2024-06-01=1 2025-03-05=2 2025-03-20=1")>
     <InlineData(3, "2024=1 2025=3")>
     Public Sub StatisticsGroupsByThePeriod(period As Integer, expected As String)
         Dim form = Graphic(period, "2024-01-01", "2025-12-31",
             "Mailbox/Inbox/1.mail|ReceivedByName: Me|ReceivedTime: 2025-03-05 10:00:00",
-            "Mailbox/Inbox/2.mail|ReceivedByName: Me|ReceivedTime: 2025-03-05 18:00:00",
+            "Mailbox/Inbox/2.mail|ReceivedByName: Me|ReceivedTime: 2025-03-05 10:45:00",
             "Mailbox/Inbox/3.mail|ReceivedByName: Me|ReceivedTime: 2025-03-20 09:00:00",
             "Mailbox/Inbox/4.mail|ReceivedByName: Me|ReceivedTime: 2024-06-01 12:00:00")
         Assert.Equal(expected, Points(form, 0))
