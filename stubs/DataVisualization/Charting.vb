@@ -2,11 +2,6 @@
 ' the members that frmStats calls, drawn through ZedGraph (column series as bars, line series as
 ' lines, the X values as text labels, and a legend with the series names). The 3D and axis
 ' settings are kept; ZedGraph draws in 2D.
-Imports System.Collections.ObjectModel
-Imports System.ComponentModel
-Imports System.Drawing
-Imports System.Linq
-Imports ZedGraph
 
 Namespace System.Windows.Forms.DataVisualization.Charting
 

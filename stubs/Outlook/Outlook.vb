@@ -1,9 +1,6 @@
 ' Stand-in for Outlook's object model, which can't run here: a mail store is read from a folder.
 ' Each subfolder of the store folder is a top-level store, each folder below it an Outlook
 ' folder, each *.mail file a MailItem and any other file an item that is not a mail.
-Imports System.Collections.Generic
-Imports System.Globalization
-Imports System.IO
 
 Namespace Microsoft.Office.Interop.Outlook
 
