@@ -2,7 +2,7 @@
 Partial Class frmStats
     Inherits System.Windows.Forms.Form
 
-    'Form esrcase du Designer Windows Form à substituer la méthode Dispose pour nettoyer la liste des composants.
+    'Form remplace la méthode Dispose pour nettoyer la liste des composants.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
