@@ -158,8 +158,8 @@ Public Class frmReceivers
         'LOADING 
         ThisAddIn.ProgressForm.pgrLoading.Maximum += _myFolder.Folders.Count
         '---------------------
-        For Each reminderFolder As Outlook.Folder In oFolders
-            exploreFolder(reminderFolder)
+        For Each oSubFolder As Outlook.Folder In oFolders
+            exploreFolder(oSubFolder)
         Next
         oFolders = Nothing
     End Sub
