@@ -32,7 +32,7 @@ Partial Class frmStats
         Me.txtStartDate = New System.Windows.Forms.TextBox()
         Me.txtEndDate = New System.Windows.Forms.TextBox()
         Me.lblEndDate = New System.Windows.Forms.Label()
-        Me.Label2 = New System.Windows.Forms.Label()
+        Me.lblStartDate = New System.Windows.Forms.Label()
         Me.lblPeriod = New System.Windows.Forms.Label()
         Me.btnDisplay = New System.Windows.Forms.Button()
         Me.lblRightsReserved = New System.Windows.Forms.Label()
@@ -75,15 +75,15 @@ Partial Class frmStats
         Me.lblEndDate.TabIndex = 4
         Me.lblEndDate.Text = "EndDate"
         '
-        'Label2
+        'lblStartDate
         '
-        Me.Label2.AutoSize = True
-        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label2.Location = New System.Drawing.Point(20, 15)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(93, 24)
-        Me.Label2.TabIndex = 5
-        Me.Label2.Text = "StartDate"
+        Me.lblStartDate.AutoSize = True
+        Me.lblStartDate.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblStartDate.Location = New System.Drawing.Point(20, 15)
+        Me.lblStartDate.Name = "lblStartDate"
+        Me.lblStartDate.Size = New System.Drawing.Size(93, 24)
+        Me.lblStartDate.TabIndex = 5
+        Me.lblStartDate.Text = "StartDate"
         '
         'lblPeriod
         '
@@ -156,7 +156,7 @@ Partial Class frmStats
         Me.Controls.Add(Me.lblRightsReserved)
         Me.Controls.Add(Me.btnDisplay)
         Me.Controls.Add(Me.lblPeriod)
-        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.lblStartDate)
         Me.Controls.Add(Me.lblEndDate)
         Me.Controls.Add(Me.txtEndDate)
         Me.Controls.Add(Me.txtStartDate)
@@ -173,7 +173,7 @@ Partial Class frmStats
     Friend WithEvents txtStartDate As TextBox
     Friend WithEvents txtEndDate As TextBox
     Friend WithEvents lblEndDate As Label
-    Friend WithEvents Label2 As Label
+    Friend WithEvents lblStartDate As Label
     Friend WithEvents lblPeriod As Label
     Friend WithEvents btnDisplay As Button
     Friend WithEvents lblRightsReserved As Label
