@@ -13,7 +13,7 @@ Public Class frmStats
     Dim arlDict2 As ArrayList
 
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmStats_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cboPeriod.Items.Clear()
         cboPeriod.Items.Add("Hourly")
         cboPeriod.Items.Add("Daily")
